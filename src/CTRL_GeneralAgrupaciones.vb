@@ -79,6 +79,15 @@ Public Class CTRL_GeneralAgrupaciones
         Me.AgrupacionesBAL = New CLS_AgrupacionesBAL
     End Sub
 
+    Private Sub InitialConfiguration()
+        ' The chart-type combo lists every ViewType and starts on Line, as the designer's EditValue
+        ' says.
+        For Each tipo As DevExpress.XtraCharts.ViewType In [Enum].GetValues(GetType(DevExpress.XtraCharts.ViewType))
+            cmbTipoGrafica.Properties.Items.Add(tipo)
+        Next
+        cmbTipoGrafica.EditValue = DevExpress.XtraCharts.ViewType.Line
+    End Sub
+
     Private Sub cmbTipoGrafica_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbTipoGrafica.SelectedIndexChanged
         Try
             ' The selected item must be a ViewType value. Anything else fails the cast and ends in

@@ -207,6 +207,14 @@ Public Class CTRL_GeneralAgrupaciones_AltoVolumen
 #End Region
 #Region "Metodos"
 
+    Private Sub InicializarControles()
+        ' The chart mode combo lists every ViewType and starts on Line.
+        For Each tipo As ViewType In [Enum].GetValues(GetType(ViewType))
+            cboGraPicoDisplayType.Properties.Items.Add(tipo)
+        Next
+        cboGraPicoDisplayType.EditValue = ViewType.Line
+    End Sub
+
 #Region "PivotGrid"
     Public Overridable Sub LoadPivotGridData(DataSource As DataTable)
         Try
