@@ -127,7 +127,7 @@ Namespace DevExpress.XtraPivotGrid
             RowKeys = DistinctKeys(rows, RowFields)
             ColumnKeys = DistinctKeys(rows, ColumnFields)
             For Each row As DataRow In rows
-                Dim key As String = KeyText(KeyOf(row, RowFields)) & Separator & Separator & KeyText(KeyOf(row, ColumnFields))
+                Dim key As String = GroupKey(KeyOf(row, RowFields), KeyOf(row, ColumnFields))
                 If Not mGroups.ContainsKey(key) Then mGroups(key) = New List(Of DataRow)
                 mGroups(key).Add(row)
             Next
@@ -145,6 +145,20 @@ Namespace DevExpress.XtraPivotGrid
             End Get
         End Property
 
+        ''' <summary>Grid cells left of the first column of values: one per row field, at least one.</summary>
+        Public ReadOnly Property HeaderColumns As Integer
+            Get
+                Return Math.Max(1, RowFields.Count)
+            End Get
+        End Property
+
+        ''' <summary>Grid cells above the first row of values: one per column field, and the data field captions.</summary>
+        Public ReadOnly Property HeaderRows As Integer
+            Get
+                Return ColumnFields.Count + 1
+            End Get
+        End Property
+
         Public Function DataField(column As Integer) As PivotGridField
             Return DataFields(column Mod DataFields.Count)
         End Function
@@ -156,7 +170,7 @@ Namespace DevExpress.XtraPivotGrid
         Public Function RowsOf(row As Integer, column As Integer) As List(Of DataRow)
             Dim rows As List(Of DataRow) = Nothing
             If Contains(row, column) Then
-                mGroups.TryGetValue(KeyText(RowKeys(row)) & Separator & Separator & KeyText(ColumnKeys(column \ DataFields.Count)), rows)
+                mGroups.TryGetValue(GroupKey(RowKeys(row), ColumnKeys(column \ DataFields.Count)), rows)
             End If
             Return If(rows, New List(Of DataRow))
         End Function
@@ -183,6 +197,10 @@ Namespace DevExpress.XtraPivotGrid
 
         Private Shared Function KeyText(key As Object()) As String
             Return String.Join(Separator, key.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)))
+        End Function
+
+        Private Shared Function GroupKey(rowKey As Object(), columnKey As Object()) As String
+            Return KeyText(rowKey) & Separator & Separator & KeyText(columnKey)
         End Function
 
         Private Shared Function DistinctKeys(rows As IEnumerable(Of DataRow), fields As List(Of PivotGridField)) As List(Of Object())
@@ -365,9 +383,8 @@ Namespace DevExpress.XtraPivotGrid
         End Property
 
         Public Sub RefreshData()
-            mLayout = Nothing
+            LayoutChanged()
             CurrentLayout()
-            Invalidate()
         End Sub
 
         ''' <summary>The layout is always fully expanded, so there is nothing left to do.</summary>
@@ -386,8 +403,8 @@ Namespace DevExpress.XtraPivotGrid
 
         Public Function CalcHitInfo(hitPoint As Point) As PivotGridHitInfo
             Dim layout As PivotLayout = CurrentLayout()
-            Dim column As Integer = CInt(Math.Floor(hitPoint.X / CellWidth)) - Math.Max(1, layout.RowFields.Count)
-            Dim row As Integer = CInt(Math.Floor(hitPoint.Y / CellHeight)) - (layout.ColumnFields.Count + 1)
+            Dim column As Integer = CInt(Math.Floor(hitPoint.X / CellWidth)) - layout.HeaderColumns
+            Dim row As Integer = CInt(Math.Floor(hitPoint.Y / CellHeight)) - layout.HeaderRows
             Dim inColumns As Boolean = column >= 0 AndAlso column < layout.ColumnCount
             Dim inRows As Boolean = row >= 0 AndAlso row < layout.RowKeys.Count
             Dim valueInfo As PivotFieldValueInfo = Nothing
@@ -419,8 +436,8 @@ Namespace DevExpress.XtraPivotGrid
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             Dim layout As PivotLayout = CurrentLayout()
-            Dim left As Integer = Math.Max(1, layout.RowFields.Count)
-            Dim top As Integer = layout.ColumnFields.Count + 1
+            Dim left As Integer = layout.HeaderColumns
+            Dim top As Integer = layout.HeaderRows
             For c As Integer = 0 To layout.ColumnCount - 1
                 Dim key As Object() = layout.ColumnKeys(c \ layout.DataFields.Count)
                 For h As Integer = 0 To key.Length - 1
@@ -435,13 +452,17 @@ Namespace DevExpress.XtraPivotGrid
                     DrawHeader(e.Graphics, key(h), h, top + r)
                 Next
                 For c As Integer = 0 To layout.ColumnCount - 1
-                    DrawCell(e.Graphics, layout, r, c, New Rectangle((left + c) * CellWidth, (top + r) * CellHeight, CellWidth, CellHeight))
+                    DrawCell(e.Graphics, layout, r, c, GridBounds(left + c, top + r))
                 Next
             Next
         End Sub
 
+        Private Shared Function GridBounds(x As Integer, y As Integer) As Rectangle
+            Return New Rectangle(x * CellWidth, y * CellHeight, CellWidth, CellHeight)
+        End Function
+
         Private Sub DrawHeader(graphics As Graphics, value As Object, x As Integer, y As Integer)
-            Dim bounds As New Rectangle(x * CellWidth, y * CellHeight, CellWidth, CellHeight)
+            Dim bounds As Rectangle = GridBounds(x, y)
             graphics.FillRectangle(SystemBrushes.Control, bounds)
             graphics.DrawRectangle(SystemPens.ControlDark, bounds)
             TextRenderer.DrawText(graphics, Convert.ToString(value), Font, bounds, SystemColors.ControlText, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
