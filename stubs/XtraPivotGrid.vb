@@ -396,8 +396,14 @@ Namespace DevExpress.XtraPivotGrid
             Invalidate()
         End Sub
 
+        ''' <summary>A source that no layout can be built from is dropped, so the pivot then paints empty, as before any load.</summary>
         Friend Function CurrentLayout() As PivotLayout
-            If mLayout Is Nothing Then mLayout = New PivotLayout(TryCast(mDataSource, DataTable), Fields)
+            Try
+                If mLayout Is Nothing Then mLayout = New PivotLayout(TryCast(mDataSource, DataTable), Fields)
+            Catch
+                DataSource = Nothing
+                Throw
+            End Try
             Return mLayout
         End Function
 

@@ -29,14 +29,20 @@ Public Class PivotJobsTests
     <InlineData(GetType(CTRL_GeneralAgrupaciones_AltoVolumen), "Subtotal", "al cargar los datos")>
     Public Sub Load_OfTextInADataColumnFailsWithItsCause(kind As Type, dataField As String, phrase As String)
         Using host As New Host(kind)
+            host.Form.Show()
             Dim table As New DataTable()
             table.Columns.Add(dataField)
             table.Rows.Add("abc")
 
             Dim failure As Exception = Assert.Throws(Of Exception)(Sub() host.Control.LoadPivotGridData(table))
+            host.Form.Refresh()
+            Application.DoEvents()
 
             Assert.Contains("""abc""", failure.Message)
             Assert.Contains(phrase, failure.Message)
+            Assert.False(host.Form.IsDisposed)
+            host.Control.LoadPivotGridData(host.Table())
+            Assert.NotEmpty(host.PaintCells())
         End Using
     End Sub
 
