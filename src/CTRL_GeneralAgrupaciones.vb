@@ -111,7 +111,7 @@ Public Class CTRL_GeneralAgrupaciones
                 d.RuntimeZooming = True
                 d.RuntimeScrolling = True
             End If
-            For Each s As DevExpress.XtraCharts.Series In gcGrafica.Series
+            For Each s As DevExpress.XtraCharts.SeriesBase In gcGrafica.Series.Cast(Of DevExpress.XtraCharts.SeriesBase)().Concat({gcGrafica.SeriesTemplate})
                 Dim view As DevExpress.XtraCharts.ISupportTransparency = TryCast(s.View, DevExpress.XtraCharts.ISupportTransparency)
                 If view IsNot Nothing Then
                     If TypeOf s.View Is DevExpress.XtraCharts.AreaSeriesView OrElse TypeOf s.View Is DevExpress.XtraCharts.Area3DSeriesView OrElse TypeOf s.View Is DevExpress.XtraCharts.RadarAreaSeriesView OrElse TypeOf s.View Is DevExpress.XtraCharts.Bar3DSeriesView Then
@@ -170,9 +170,9 @@ Public Class CTRL_GeneralAgrupaciones
                 ' the current culture. Negatives get a minus sign instead of parentheses. Under
                 ' en-US, -1234.5 shows as "-$1,234.50".
                 e.DisplayText = FormatCurrency(e.Value, 2, TriState.False, TriState.False, TriState.UseDefault)
-                If e.DataField.Caption = "CancelAdminPorc" Then
-                    e.DisplayText = String.Format("{0:p2}", e.Value)
-                End If
+            End If
+            If e.DataField.Caption = "CancelAdminPorc" Then
+                e.DisplayText = String.Format("{0:p2}", e.Value)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message & vbCrLf & ex.StackTrace, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -253,7 +253,7 @@ Partial Class CTRL_GeneralAgrupaciones_AltoVolumen
         Me.ChartControl1.Legend.Name = "Default Legend"
         Me.ChartControl1.Location = New System.Drawing.Point(0, 0)
         Me.ChartControl1.Name = "ChartControl1"
-        Me.ChartControl1.SeriesDataMember = "Acreedor"
+        Me.ChartControl1.SeriesDataMember = "Series"
         Me.ChartControl1.SeriesSerializable = New DevExpress.XtraCharts.Series(-1) {}
         Me.ChartControl1.SeriesTemplate.ArgumentDataMember = "Arguments"
         Me.ChartControl1.SeriesTemplate.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.Qualitative
@@ -263,7 +263,7 @@ Partial Class CTRL_GeneralAgrupaciones_AltoVolumen
         Me.ChartControl1.SeriesTemplate.Label = PointSeriesLabel1
         Me.ChartControl1.SeriesTemplate.LabelsVisibility = DevExpress.Utils.DefaultBoolean.[False]
         Me.ChartControl1.SeriesTemplate.LegendTextPattern = "{V:c2}"
-        Me.ChartControl1.SeriesTemplate.SeriesDataMember = "Acreedor"
+        Me.ChartControl1.SeriesTemplate.SeriesDataMember = "Series"
         Me.ChartControl1.SeriesTemplate.ValueDataMembersSerializable = "Values"
         Me.ChartControl1.SeriesTemplate.View = LineSeriesView1
         Me.ChartControl1.Size = New System.Drawing.Size(0, 0)

@@ -103,7 +103,7 @@ Public Class CTRL_GeneralAgrupaciones_AltoVolumen
                 diag3.RuntimeZooming = True
                 diag3.RuntimeScrolling = True
             End If
-            For Each series As Series In ChartControl1.Series
+            For Each series As SeriesBase In ChartControl1.Series.Cast(Of SeriesBase)().Concat({ChartControl1.SeriesTemplate})
                 Dim area As ISupportTransparency = TryCast(series.View, ISupportTransparency)
                 If area IsNot Nothing Then
                     ' Area and 3D bar views get partial transparency (135 of 255) so overlapping
@@ -165,9 +165,9 @@ Public Class CTRL_GeneralAgrupaciones_AltoVolumen
                 ' Two decimals, no leading zero and a minus sign instead of parentheses, in the
                 ' current culture. For example, -0.5 shows as -$.50 under a US culture.
                 e.DisplayText = FormatCurrency(e.Value, 2, TriState.False, TriState.False)
-                If e.DataField.Caption = "Documentos" Then
-                    e.DisplayText = String.Format("{0:f0}", e.Value)
-                End If
+            End If
+            If e.DataField.Caption = "Documentos" Then
+                e.DisplayText = String.Format("{0:f0}", e.Value)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message & vbCrLf & ex.StackTrace, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)

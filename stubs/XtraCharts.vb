@@ -65,8 +65,12 @@ Namespace DevExpress.XtraCharts
         Inherits SimpleDiagramSeriesViewBase
     End Class
 
-    Public Class Series
+    Public MustInherit Class SeriesBase
         Public Property View As SeriesViewBase
+    End Class
+
+    Public Class Series
+        Inherits SeriesBase
     End Class
 
     Public Class NumericOptions
@@ -143,6 +147,8 @@ Namespace DevExpress.XtraCharts
 
     ''' <summary>The settings from which the chart makes its series.</summary>
     Public Class SeriesTemplate
+        Inherits SeriesBase
+
         Private ReadOnly mChart As ChartControl
 
         Friend Sub New(chart As ChartControl)
@@ -159,7 +165,6 @@ Namespace DevExpress.XtraCharts
         Public Property SeriesDataMember As String
         Public Property SynchronizePointOptions As Boolean
         Public Property ValueDataMembersSerializable As String
-        Public Property View As SeriesViewBase
 
         ''' <summary>Gives the template a new view of the type, and the chart the diagram that view is drawn on.</summary>
         Public Sub ChangeView(viewType As ViewType)

@@ -1,5 +1,6 @@
 Imports System.Globalization
 Imports System.Threading
+Imports DevExpress.XtraPivotGrid
 Imports LORVAVEX.MINETRA.Satelites.AuditaNet.WinForms
 
 Public Class PivotJobsTests
@@ -48,12 +49,14 @@ Public Class PivotJobsTests
 
     <Theory>
     <InlineData(GetType(CTRL_GeneralAgrupaciones), "-$1,234.50|-$1,234.50|$50.00|$50.00|$.25|$.25||")>
+    <InlineData(GetType(CTRL_GeneralAgrupaciones), "-$1,234.50|-$1,234.50|-123,450.00 %|$50.00|$50.00|5,000.00 %|$.25|$.25|25.00 %|||", "CancelAdminPorc")>
     <InlineData(GetType(CTRL_GeneralAgrupaciones_AltoVolumen), "4|-$1,234.50|1|$50.00|1|$.25||")>
-    Public Sub CellText_OfTheAmountsIsCurrencyWithAMinusSign(kind As Type, texts As String)
+    Public Sub CellText_OfTheAmountsIsCurrencyWithAMinusSign(kind As Type, texts As String, Optional addedDataCaption As String = Nothing)
         Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
         Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
         Try
             Using host As New Host(kind)
+                If addedDataCaption IsNot Nothing Then host.Pivot.Fields.Add(New PivotGridField With {.Caption = addedDataCaption, .FieldName = "CancelAdmin", .Area = PivotArea.DataArea, .AreaIndex = 2})
                 host.Control.LoadPivotGridData(host.Table())
 
                 Assert.Equal(texts, String.Join("|", host.PaintCells().Select(Function(c) c.Item2)))
