@@ -187,7 +187,7 @@ Public Class CTRL_GeneralAgrupaciones
     Private Sub FocusedCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles pgTablaCanceladosMes.FocusedCellChanged
         ' Pivot-raised calls run only after a left-button MouseUp has set ChangeManually. Calls
         ' from the public FocusedCellChanged pass this control as sender, so they always run.
-        If sender.[GetType]() Is pgTablaCanceladosMes.GetType() Then
+        If sender.GetType() Is pgTablaCanceladosMes.GetType() Then
             If ChangeManually Then FocusedCellChangedExecution(sender, e)
         Else
             FocusedCellChangedExecution(sender, e)
@@ -211,7 +211,7 @@ Public Class CTRL_GeneralAgrupaciones
                 ' drill-down keeps the previous list and raises no event.
                 Me._AgrupacionIdList = New List(Of Integer)()
                 For Each itemRow As DataRow In ds.Rows
-                    If Not Information.IsDBNull(itemRow(0)) Then Me._AgrupacionIdList.Add(CInt(itemRow(0)))
+                    If Not IsDBNull(itemRow(0)) Then Me._AgrupacionIdList.Add(CInt(itemRow(0)))
                 Next
 
                 ' The sender is the pivot or this control, depending on the caller. Handlers read
