@@ -165,7 +165,6 @@ Public Class CTRL_GeneralAgrupaciones
     Private Sub PivotGridAgrupacionesCanceladosMes_CustomCellDisplayText(ByVal sender As Object, ByVal e As PivotCellDisplayTextEventArgs) Handles pgTablaCanceladosMes.CustomCellDisplayText
         Try
             If e.DataField.Caption = "CancelAdmin" OrElse String.Compare(e.DataField.Caption, "Solicitado", True) = 0 OrElse String.Compare(e.DataField.Caption, "Cancelado", True) = 0 Then
-                CType(System.Globalization.CultureInfo.CreateSpecificCulture("es-US").NumberFormat.Clone(), System.Globalization.NumberFormatInfo).CurrencyNegativePattern = 14
                 ' This replaces the "{0:p2}" CellFormat of the matching fields with currency from
                 ' the current culture. Negatives get a minus sign instead of parentheses. Under
                 ' en-US, -1234.5 shows as "-$1,234.50".

@@ -160,8 +160,6 @@ Public Class CTRL_GeneralAgrupaciones_AltoVolumen
     Private Sub PivotGridControl1_CustomCellDisplayText(ByVal sender As Object, ByVal e As DevExpress.XtraPivotGrid.PivotCellDisplayTextEventArgs) Handles PivotGridControl1.CustomCellDisplayText
         Try
             If (e.DataField.Caption = "Subtotal") OrElse (String.Compare(e.DataField.Caption, "Valor Iva", True) = 0) OrElse (String.Compare(e.DataField.Caption, "Valor Descuento", True) = 0) Then
-                Dim currencyFormatInfo As Globalization.NumberFormatInfo = CType(Globalization.CultureInfo.CreateSpecificCulture("es-CO").NumberFormat.Clone(), Globalization.NumberFormatInfo)
-                currencyFormatInfo.CurrencyNegativePattern = 14
                 ' Two decimals, no leading zero and a minus sign instead of parentheses, in the
                 ' current culture. For example, -0.5 shows as -$.50 under a US culture.
                 e.DisplayText = FormatCurrency(e.Value, 2, TriState.False, TriState.False)
