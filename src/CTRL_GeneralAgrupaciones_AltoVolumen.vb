@@ -104,14 +104,14 @@ Public Class CTRL_GeneralAgrupaciones_AltoVolumen
                 diag3.RuntimeScrolling = True
             End If
             For Each series As SeriesBase In ChartControl1.Series.Cast(Of SeriesBase)().Concat({ChartControl1.SeriesTemplate})
-                Dim area As ISupportTransparency = TryCast(series.View, ISupportTransparency)
-                If area IsNot Nothing Then
+                Dim transparentView As ISupportTransparency = TryCast(series.View, ISupportTransparency)
+                If transparentView IsNot Nothing Then
                     ' Area and 3D bar views get partial transparency (135 of 255) so overlapping
                     ' series stay visible. Other views are made opaque.
                     If TypeOf series.View Is AreaSeriesView OrElse TypeOf series.View Is Area3DSeriesView OrElse TypeOf series.View Is RadarAreaSeriesView OrElse TypeOf series.View Is Bar3DSeriesView Then
-                        area.Transparency = CByte(135)
+                        transparentView.Transparency = 135
                     Else
-                        area.Transparency = CByte(0)
+                        transparentView.Transparency = 0
                     End If
                 End If
             Next
@@ -175,8 +175,8 @@ Public Class CTRL_GeneralAgrupaciones_AltoVolumen
         Try
             ' The drill-down holds the source rows behind the focused cell. Taking the distinct
             ' IdAgrupacion values from it gives the grouping ids of that cell.
-            Dim pg = pivot.Cells.GetFocusedCellInfo
-            Dim dataSource = pg.CreateDrillDownDataSource
+            Dim cellInfo = pivot.Cells.GetFocusedCellInfo
+            Dim dataSource = cellInfo.CreateDrillDownDataSource
             Dim dt As DataTable = ConvertPivotDrillDownDataSourceToDataTable(dataSource)
             ' With no rows behind the cell, the previous AgrupacionIdList is kept and no event is
             ' raised.
