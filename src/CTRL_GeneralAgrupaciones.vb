@@ -95,7 +95,7 @@ Public Class CTRL_GeneralAgrupaciones
             gcGrafica.SeriesTemplate.ChangeView(CType(cmbTipoGrafica.SelectedItem, DevExpress.XtraCharts.ViewType))
             If gcGrafica.SeriesTemplate.Label IsNot Nothing Then
                 ' Labels and crosshair are kept exclusive: visible labels turn the crosshair off.
-                gcGrafica.SeriesTemplate.LabelsVisibility = If(chkDataVisible.Checked, DevExpress.Utils.DefaultBoolean.[True], DevExpress.Utils.DefaultBoolean.[False])
+                gcGrafica.SeriesTemplate.LabelsVisibility = If(chkDataVisible.Checked, DevExpress.Utils.DefaultBoolean.True, DevExpress.Utils.DefaultBoolean.False)
                 gcGrafica.CrosshairEnabled = If(chkDataVisible.Checked, DevExpress.Utils.DefaultBoolean.False, DevExpress.Utils.DefaultBoolean.True)
                 chkDataVisible.Enabled = True
             Else
@@ -130,7 +130,7 @@ Public Class CTRL_GeneralAgrupaciones
 
     Private Sub chkDataVisible_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkDataVisible.CheckedChanged
         Try
-            gcGrafica.SeriesTemplate.LabelsVisibility = If(chkDataVisible.Checked, DevExpress.Utils.DefaultBoolean.[True], DevExpress.Utils.DefaultBoolean.[False])
+            gcGrafica.SeriesTemplate.LabelsVisibility = If(chkDataVisible.Checked, DevExpress.Utils.DefaultBoolean.True, DevExpress.Utils.DefaultBoolean.False)
             gcGrafica.CrosshairEnabled = If(chkDataVisible.Checked, DevExpress.Utils.DefaultBoolean.False, DevExpress.Utils.DefaultBoolean.True)
 
 
